@@ -38,13 +38,14 @@ Public Class folderlister
     End Function
 
     Function GetFileName(ByVal s As String)
-        ' Example: "C:\a\b.txt" gives "b.txt"; with no backslash, -1 + 1 keeps the whole string.
-        slash = s.LastIndexOf("\")
+        ' Example: "C:\a\b.txt" gives "b.txt" (under Mono on Linux the separator is "/"); with no
+        ' separator, -1 + 1 keeps the whole string.
+        slash = s.LastIndexOf(IO.Path.DirectorySeparatorChar)
         filename = s.Substring(slash + 1)
         Return filename
     End Function
     Function GetFolderPath(ByVal s As String)
-        slash = s.LastIndexOf("\")
+        slash = s.LastIndexOf(IO.Path.DirectorySeparatorChar)
         foldername = s.Substring(0, slash + 1)
         Return foldername
     End Function

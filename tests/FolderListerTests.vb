@@ -79,6 +79,13 @@ Public Class FolderListerTests
     End Sub
 
     <Fact>
+    Public Sub WithoutFullPathListsBareFileNames()
+        MakeFiles("a.txt")
+        Browse(tmp)
+        Assert.Equal({"a.txt"}, Lines())
+    End Sub
+
+    <Fact>
     Public Sub ClearEmptiesListAndTotal()
         MakeFiles("a.txt")
         Browse(tmp)
