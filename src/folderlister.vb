@@ -25,6 +25,7 @@ Public Class folderlister
             files = System.IO.Directory.GetFiles(folderBrowserDialog1.SelectedPath, "*.*")
             ' all is reset only by Clear, so the total spans every listing since then.
             all += files.Length
+            fold = folderBrowserDialog1.SelectedPath
             ListFiles()
             texts()
             If subfolders.Checked = True Then
@@ -90,8 +91,8 @@ Public Class folderlister
             sb.Append(vbCrLf & "_______________________________________")
 
             sb.Append(vbCrLf & "A Total of " & files.Length.ToString.ToUpper & " files in ")
-            ' item still holds the last file from the loop, so its folder is the one just listed.
-            sb.Append(vbCrLf & GetFolderPath(item).ToUpper & vbCrLf & vbCrLf)
+            ' fold is the folder just listed: get_data and subfldr set it before calling here.
+            sb.Append(vbCrLf & fold.ToUpper & vbCrLf & vbCrLf)
         End If
     End Sub
     Sub texts()

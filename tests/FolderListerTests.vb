@@ -86,6 +86,23 @@ Public Class FolderListerTests
     End Sub
 
     <Fact>
+    Public Sub SubfoldersAndSummaryListEveryFolderUnderItsOwnName()
+        MakeFiles(Path.Combine("a", "b", "one.txt"), Path.Combine("a", "b", "two.log"), Path.Combine("a", "c", "three.dat"))
+        Directory.CreateDirectory(Path.Combine(tmp, "a", "b", "d"))
+        main.subfolders.Checked = True
+        main.summary.Checked = True
+        Browse(tmp)
+
+        Dim l = Lines()
+        Dim summaries = Enumerable.Range(0, l.Length - 1).Where(Function(i) l(i).StartsWith("A Total of ")).Select(Function(i) l(i) & l(i + 1))
+        Dim says = Function(n As Integer, folder As String) "A Total of " & n & " files in " & Path.Combine(tmp, folder).ToUpper
+        Dim expected = {says(0, ""), says(0, "a"), says(2, Path.Combine("a", "b")), says(0, Path.Combine("a", "b", "d")), says(1, Path.Combine("a", "c"))}
+        Assert.Equal(expected.OrderBy(Function(x) x), summaries.OrderBy(Function(x) x))
+        Assert.Equal({"one.txt", "three.dat", "two.log"}, l.Where(Function(x) Not x.StartsWith("_") AndAlso Not x.StartsWith("A Total") AndAlso Not x.StartsWith(tmp.ToUpper)).OrderBy(Function(x) x))
+        Assert.Equal("3", main.total.Text)
+    End Sub
+
+    <Fact>
     Public Sub ClearEmptiesListAndTotal()
         MakeFiles("a.txt")
         Browse(tmp)
