@@ -18,11 +18,13 @@ Public Class folderlister
 
 
         If result = Windows.Forms.DialogResult.OK Then
+            ' A folder that cannot be read is reported, and nothing is listed or counted.
+            On Error GoTo unreadable
             subf = IO.Directory.GetDirectories(folderBrowserDialog1.SelectedPath)
+            files = System.IO.Directory.GetFiles(folderBrowserDialog1.SelectedPath, "*.*")
             ' From here on, an error in this procedure or in the calls below it resumes at the
             ' next statement here.
             On Error Resume Next
-            files = System.IO.Directory.GetFiles(folderBrowserDialog1.SelectedPath, "*.*")
             ' all is reset only by Clear, so the total spans every listing since then.
             all += files.Length
             fold = folderBrowserDialog1.SelectedPath
@@ -34,6 +36,9 @@ Public Class folderlister
             End If
         End If
 
+        Return files
+unreadable:
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
         Return files
 
     End Function
@@ -139,13 +144,18 @@ Public Class folderlister
     End Sub
     Private Function subfldr(ByVal f As String)
         ' For Each reads subf once, so reassigning it below only sets what the recursive call
-        ' walks; this loop finishes its own array.
+        ' walks; this loop finishes its own array. A folder that cannot be read is reported,
+        ' and the walk goes on with the next one.
         For Each fold In subf
-            files = System.IO.Directory.GetFiles(fold, "*.*")
-            all += files.Length
-            ListFiles()
-            subf = IO.Directory.GetDirectories(fold)
-            subfldr(fold)
+            Try
+                files = System.IO.Directory.GetFiles(fold, "*.*")
+                all += files.Length
+                ListFiles()
+                subf = IO.Directory.GetDirectories(fold)
+                subfldr(fold)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
+            End Try
         Next
         Return files
     End Function

@@ -17,6 +17,7 @@ Public Class FolderListerTests
     Public Sub Dispose() Implements IDisposable.Dispose
         main.Close()
         Environment.CurrentDirectory = startFolder
+        unreadable.ForEach(Sub(name) rmdir(name))
         Directory.Delete(tmp, True)
     End Sub
 
@@ -28,29 +29,50 @@ Public Class FolderListerTests
         Next
     End Sub
 
-    ' Runs reply on the next window that opens over the main one.
-    Private Sub Answer(reply As Action(Of Form))
+    ' A folder whose name is not UTF-8 cannot be opened under Mono, as a folder without read
+    ' rights cannot; the tests may run as root, who can read every other folder.
+    Private Declare Function mkdir Lib "libc" (name As Byte(), mode As Integer) As Integer
+    Private Declare Function rmdir Lib "libc" (name As Byte()) As Integer
+    Private ReadOnly unreadable As New List(Of Byte())
+
+    ' Makes such a folder in folder under tmp and gives its path as Mono lists it.
+    Private Function MakeUnreadable(folder As String) As String
+        Directory.CreateDirectory(Path.Combine(tmp, folder))
+        unreadable.Add(Text.Encoding.UTF8.GetBytes(Path.Combine(tmp, folder, "bad")).Concat({CByte(&HFF), CByte(0)}).ToArray())
+        mkdir(unreadable.Last(), &O755)
+        Return Directory.GetDirectories(Path.Combine(tmp, folder), "bad*").Single()
+    End Function
+
+    ' Runs reply on each of the next count windows that open over the main one while it is open,
+    ' and gives them.
+    Private Function Answer(reply As Action(Of Form), Optional count As Integer = 1) As List(Of Form)
+        Dim answered As New List(Of Form)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
+                If main.IsDisposed Then timer.Stop() : Return
                 For Each f As Form In Application.OpenForms
-                    If f IsNot main AndAlso f.Visible Then
-                        timer.Stop()
+                    If f IsNot main AndAlso f.Visible AndAlso Not answered.Contains(f) Then
+                        answered.Add(f)
+                        If answered.Count = count Then timer.Stop()
                         reply(f)
                         Exit For
                     End If
                 Next
             End Sub
         timer.Start()
-    End Sub
+        Return answered
+    End Function
 
-    ' Clicks Browse and chooses folder in the dialog; Nothing cancels it.
-    Private Sub Browse(folder As String)
+    ' Clicks Browse and chooses folder in the dialog, then closes as many message boxes as
+    ' messages says; Nothing cancels the dialog. Gives the windows answered.
+    Private Function Browse(folder As String, Optional messages As Integer = 0) As List(Of Form)
         Dim dialog = CType(GetType(Global.FolderLister.folderlister).GetField("folderBrowserDialog1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), FolderBrowserDialog)
         If folder IsNot Nothing Then dialog.SelectedPath = folder
-        Answer(Sub(f) If folder Is Nothing Then f.CancelButton.PerformClick() Else f.AcceptButton.PerformClick())
+        Dim answered = Answer(Sub(f) If folder Is Nothing Then f.CancelButton.PerformClick() Else f.AcceptButton.PerformClick(), 1 + messages)
         main.Button1.PerformClick()
-    End Sub
+        Return answered
+    End Function
 
     Private Sub Raise(control As Control, handler As String, e As EventArgs)
         control.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
@@ -74,6 +96,11 @@ Public Class FolderListerTests
         Assert.Equal("3", main.total.Text)
 
         Browse(Nothing)
+        Assert.Equal(3, Lines().Length)
+        Assert.Equal("3", main.total.Text)
+
+        ' A folder that cannot be read is reported, and nothing is listed or counted.
+        Assert.Equal(2, Browse(MakeUnreadable("three"), 1).Count)
         Assert.Equal(3, Lines().Length)
         Assert.Equal("3", main.total.Text)
     End Sub
@@ -100,6 +127,15 @@ Public Class FolderListerTests
         Assert.Equal(expected.OrderBy(Function(x) x), summaries.OrderBy(Function(x) x))
         Assert.Equal({"one.txt", "three.dat", "two.log"}, l.Where(Function(x) Not x.StartsWith("_") AndAlso Not x.StartsWith("A Total") AndAlso Not x.StartsWith(tmp.ToUpper)).OrderBy(Function(x) x))
         Assert.Equal("3", main.total.Text)
+
+        ' A subfolder that cannot be read is reported, and the walk goes on past it, whichever
+        ' of x and y comes first.
+        main.Button2.PerformClick()
+        MakeFiles(Path.Combine("e", "x", "x.txt"), Path.Combine("e", "y", "y.txt"))
+        MakeUnreadable(Path.Combine("e", "x"))
+        MakeUnreadable(Path.Combine("e", "y"))
+        Assert.Equal(3, Browse(Path.Combine(tmp, "e"), 2).Count)
+        Assert.Equal("2", main.total.Text)
     End Sub
 
     <Fact>
