@@ -174,7 +174,12 @@ unreadable:
                 My.Computer.FileSystem.WriteAllText("c:\documents and settings\" & filename & "\desktop\FolderTree.txt", TextBox1.Text, False)
             Catch ex As Exception
                 MsgBox(ex.Message & vbCrLf & "Saving to C:\..", MsgBoxStyle.Critical)
-                My.Computer.FileSystem.WriteAllText("c:\FolderTree.txt", TextBox1.Text, False)
+                Try
+                    My.Computer.FileSystem.WriteAllText("c:\FolderTree.txt", TextBox1.Text, False)
+                Catch ex2 As Exception
+                    MsgBox(ex2.Message, MsgBoxStyle.Critical)
+                    Return 0
+                End Try
 
             End Try
             Save_.Text = "OK!"

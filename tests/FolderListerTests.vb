@@ -150,13 +150,9 @@ Public Class FolderListerTests
     <Fact>
     Public Sub SaveWritesListToFolderTreeTxt()
         Environment.CurrentDirectory = tmp
-        Dim shown As Form = Nothing
-        Answer(Sub(f)
-                   shown = f
-                   f.Close()
-               End Sub)
+        Dim shown = Answer(Sub(f) f.Close())
         main.Save_.PerformClick()
-        Assert.NotNull(shown)
+        Assert.Single(shown)
         Assert.Empty(Directory.GetFiles(tmp))
 
         main.TextBox1.Text = "a.txt" & vbCrLf
@@ -165,6 +161,16 @@ Public Class FolderListerTests
         Assert.EndsWith("\desktop\FolderTree.txt", saved)
         Assert.Equal(main.TextBox1.Text, File.ReadAllText(saved))
         Assert.Equal("OK!", main.Save_.Text)
+
+        ' Where neither file can be written, both errors are shown and the button does not say OK!.
+        main.Save_.Text = "Save.."
+        File.Delete(saved)
+        Directory.CreateDirectory(saved)
+        Directory.CreateDirectory(Path.Combine(tmp, "c:\FolderTree.txt"))
+        shown = Answer(Sub(f) f.Close(), 2)
+        main.Save_.PerformClick()
+        Assert.Equal(2, shown.Count)
+        Assert.Equal("Save..", main.Save_.Text)
     End Sub
 
     <Fact>
