@@ -55,11 +55,11 @@ unreadable:
         foldername = s.Substring(0, slash + 1)
         Return foldername
     End Function
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save_.Click
+    Private Sub Save__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save_.Click
         savetxt()
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         TextBox1.Clear()
         all = 0
