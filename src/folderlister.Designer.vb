@@ -220,7 +220,7 @@ Partial Class folderlister
     End Sub
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Dim folderBrowserDialog1 As New System.Windows.Forms.FolderBrowserDialog
+    Dim folderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents total As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label

@@ -95,7 +95,7 @@ unreadable:
         If summary.Checked = True Then
             sb.Append(vbCrLf & "_______________________________________")
 
-            sb.Append(vbCrLf & "A Total of " & files.Length.ToString.ToUpper & " files in ")
+            sb.Append(vbCrLf & "A Total of " & files.Length.ToString & " files in ")
             ' fold is the folder just listed: get_data and subfldr set it before calling here.
             sb.Append(vbCrLf & fold.ToUpper & vbCrLf & vbCrLf)
         End If
@@ -123,7 +123,7 @@ unreadable:
 
         Dim x As New About
         x.DesktopLocation = thischildform
-        x.Enabled() = True
+        x.Enabled = True
         x.Show()
     End Sub
 
@@ -139,7 +139,7 @@ unreadable:
                     update += 0.02
             End Select
 
-            Me.Opacity() = update
+            Me.Opacity = update
         Next
     End Sub
     Private Function subfldr(ByVal f As String)
