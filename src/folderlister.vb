@@ -9,7 +9,6 @@ Public Class folderlister
     Dim slash As Integer
     Dim all As ULong
     Dim filename As String
-    Dim foldername As String
 
     Function get_data()
 
@@ -49,11 +48,6 @@ unreadable:
         slash = s.LastIndexOf(IO.Path.DirectorySeparatorChar)
         filename = s.Substring(slash + 1)
         Return filename
-    End Function
-    Function GetFolderPath(ByVal s As String)
-        slash = s.LastIndexOf(IO.Path.DirectorySeparatorChar)
-        foldername = s.Substring(0, slash + 1)
-        Return foldername
     End Function
     Private Sub Save__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Save_.Click
         savetxt()
